@@ -278,7 +278,7 @@ Public Class Form1
         ListBox1.Refresh()
 
         ' Diashow anpassen
-        PicArray(Boxname).ImageLocation = My.Computer.FileSystem.GetFiles(Diry).First
+        PicArray(Boxname).ImageLocation = My.Computer.FileSystem.GetFiles(Diry).FirstOrDefault
 
         ' Erstes Element der LIstbox aktivieren
         ListBox1.SelectedIndex = 0
@@ -425,10 +425,9 @@ Public Class Form1
             If FolderBrowserDialog2.ShowDialog = DialogResult.OK Then
 
                 PfadDatei = .SelectedPath
-                Dirtext = PfadDatei
 
                 ' Prüfen ob das Verzeichnis Bilder enthält
-                If Directory.GetDirectories(Dirtext).Length = 0 AndAlso Directory.GetFiles(Dirtext).Length = 0 Then
+                If Directory.GetDirectories(PfadDatei).Length = 0 AndAlso Directory.GetFiles(PfadDatei).Length = 0 Then
                     Dim tmpdialog As String
                     tmpdialog = MsgBox("Dieses Verzeichnis enthält keine Bilddateien!", MsgBoxStyle.OkOnly)
                     If tmpdialog = 1 Then
@@ -437,6 +436,7 @@ Public Class Form1
                     End If
                 End If
 
+                Dirtext = PfadDatei
                 Block = False
 
                 Fileordner = New IO.DirectoryInfo(PfadDatei)
