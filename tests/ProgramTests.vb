@@ -1,0 +1,33 @@
+Public Class ProgramTests
+
+    Private Shared Function Xdotool(argumente As String) As Integer
+        Using aufruf = Diagnostics.Process.Start("timeout", "20 xdotool " & argumente)
+            aufruf.WaitForExit()
+            Return aufruf.ExitCode
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ExeOpensTheWindowAndBeendenEndsIt()
+        Dim programm = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EasyPicturesorter.exe")
+        Application.DoEvents()
+        Dim prozess = Diagnostics.Process.Start("mono", """" & programm & """")
+        Try
+            Assert.Equal(0, Xdotool("search --sync --onlyvisible --name ""^Easy Picturesorter 2.0$"""))
+            Assert.Equal(0, Xdotool("search --sync --onlyvisible --name ""^Beenden$"" mousemove --window %1 10 10 click 1"))
+
+            Assert.True(prozess.WaitForExit(10000))
+            Assert.Equal(0, prozess.ExitCode)
+        Finally
+            If Not prozess.HasExited Then prozess.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub HelpFileStandsBesideTheProgram()
+        Dim hilfe = File.ReadAllBytes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "help.CHM"))
+
+        Assert.Equal("ITSF", Text.Encoding.ASCII.GetString(hilfe, 0, 4))
+    End Sub
+
+End Class
