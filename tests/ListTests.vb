@@ -9,15 +9,18 @@ Public Class ListTests
     End Function
 
     <Fact>
-    Public Sub SkipDropsTheSelectedAndShowsTheNext()
+    Public Sub SkipDropsTheSelectedAndShowsTheNextInItsPlace()
         Dim form = ReadyWithThree()
+        form.ListBox1.ClearSelected()
+        form.ListBox1.SelectedIndex = 1
+        ClickOn(form.ListBox1)
 
         form.Button4.PerformClick()
 
-        Assert.Equal({"b.jpg", "c.jpg"}, form.ListBox1.Items.Cast(Of String))
-        Assert.True(File.Exists(Path.Combine(quelle, "a.jpg")))
-        Assert.Equal("b.jpg", form.TextBox1.Text)
-        Assert.Equal(quelle & "\b.jpg", form.PictureBox1.ImageLocation)
+        Assert.Equal({"a.jpg", "c.jpg"}, form.ListBox1.Items.Cast(Of String))
+        Assert.True(File.Exists(Path.Combine(quelle, "b.jpg")))
+        Assert.Equal("c.jpg", form.TextBox1.Text)
+        Assert.Equal(quelle & "\c.jpg", form.PictureBox1.ImageLocation)
         form.Dispose()
     End Sub
 

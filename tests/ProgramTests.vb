@@ -10,6 +10,10 @@ Public Class ProgramTests
     <Fact>
     Public Sub ExeOpensTheWindowAndBeendenEndsIt()
         Dim programm = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EasyPicturesorter.exe")
+        ' Windows that other tests left behind would lie over the new one.
+        For Each offen In Application.OpenForms.Cast(Of Form).ToArray()
+            offen.Dispose()
+        Next
         Application.DoEvents()
         Dim prozess = Diagnostics.Process.Start("mono", """" & programm & """")
         Try
