@@ -141,7 +141,6 @@ Public Class Form1
         Dim zufall As String = ""
 
         Dim counter As Long = 1
-        Button7.Visible = True
 
         If Block = False Then
 
@@ -204,8 +203,8 @@ Public Class Form1
                     counter = Directory.GetFiles(Diry).Length + 1
 
 
-                    ' Pads to five digits: 7 gives "00007" and 123 gives "00123". From 10000 on no
-                    ' branch applies and zufall keeps its earlier value.
+                    ' Pads to five digits: 7 gives "00007" and 123 gives "00123". From 10000 on the
+                    ' number is used as it is.
                     If counter < 10 Then
                         zufall = "0000" & counter
                     ElseIf counter < 100 Then
@@ -214,7 +213,16 @@ Public Class Form1
                         zufall = "00" & counter
                     ElseIf counter < 10000 Then
                         zufall = "0" & counter
+                    Else
+                        zufall = CStr(counter)
                     End If
+
+                    ' A name already taken, e.g. after an earlier picture of the folder was deleted,
+                    ' moves on to the next free number.
+                    Do While File.Exists(Diry & TxtArray(location).Text & "_" & zufall & ".jpg")
+                        counter = counter + 1
+                        zufall = Format(counter, "00000")
+                    Loop
 
                     ' Neuen Dateinamen erstellen
                     Dim neu As String
@@ -251,6 +259,7 @@ Public Class Form1
 
                 Next
 
+                Button7.Visible = True
                 laden()
 
             End If
@@ -305,10 +314,10 @@ Public Class Form1
             Exit Sub
         End If
 
-        ' Steps back one place when the remembered position is past the end, e.g. 5 items and
-        ' Listpos 5 give 4.
+        ' Moves to the last item when the remembered position is past the end, e.g. 5 items and
+        ' Listpos 5 or 6 give 4.
         If Listpos >= ListBox1.Items.Count Then
-            Listpos = Listpos - 1
+            Listpos = ListBox1.Items.Count - 1
         End If
 
         ListBox1.SelectedIndex = Listpos
@@ -427,7 +436,7 @@ Public Class Form1
                 PfadDatei = .SelectedPath
 
                 ' Prüfen ob das Verzeichnis Bilder enthält
-                If Directory.GetDirectories(PfadDatei).Length = 0 AndAlso Directory.GetFiles(PfadDatei).Length = 0 Then
+                If Directory.GetFiles(PfadDatei, "*.jpg").Length = 0 Then
                     Dim tmpdialog As String
                     tmpdialog = MsgBox("Dieses Verzeichnis enthält keine Bilddateien!", MsgBoxStyle.OkOnly)
                     If tmpdialog = 1 Then

@@ -64,9 +64,14 @@ Public Class FolderTests
         Dim form = Ready(NewFolder(), quelle)
         Messages.Clear()
 
-        Choose(form, form.FolderBrowserDialog2, NewFolder(), form.Button1)
+        Dim ohneJpeg = NewFolder()
+        File.WriteAllText(Path.Combine(ohneJpeg, "notiz.txt"), "")
+        Directory.CreateDirectory(Path.Combine(ohneJpeg, "alt"))
 
-        Assert.Equal({"Dieses Verzeichnis enthält keine Bilddateien!"}, Messages)
+        Choose(form, form.FolderBrowserDialog2, NewFolder(), form.Button1)
+        Choose(form, form.FolderBrowserDialog2, ohneJpeg, form.Button1)
+
+        Assert.Equal({"Dieses Verzeichnis enthält keine Bilddateien!", "Dieses Verzeichnis enthält keine Bilddateien!"}, Messages)
         Assert.Equal({"a.jpg"}, form.ListBox1.Items.Cast(Of String))
         Assert.Equal(quelle, form.Dirtext)
         form.Dispose()

@@ -25,6 +25,21 @@ Public Class ListTests
     End Sub
 
     <Fact>
+    Public Sub SkipOfTheLastTwoShowsTheOneLeft()
+        Dim form = ReadyWithThree()
+        form.ListBox1.ClearSelected()
+        form.ListBox1.SelectedIndex = 2
+        ClickOn(form.ListBox1)
+        form.ListBox1.SetSelected(1, True)
+
+        form.Button4.PerformClick()
+
+        Assert.Equal("a.jpg", form.TextBox1.Text)
+        Assert.Equal(quelle & "\a.jpg", form.PictureBox1.ImageLocation)
+        form.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesTheShownPictureFromDisk()
         Dim form = ReadyWithThree()
 

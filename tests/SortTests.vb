@@ -61,6 +61,7 @@ Public Class SortTests
         Choose(ohneQuelle, ohneQuelle.FolderBrowserDialog1, projekt, ohneQuelle.Button2)
         NameBox(ohneQuelle, 0).Text = "Rot"
         ClickOn(Tile(ohneQuelle, 0))
+        Assert.False(ohneQuelle.Button7.Visible)
         ohneQuelle.Dispose()
 
         Dim form = Ready(projekt, quelle)
@@ -69,6 +70,23 @@ Public Class SortTests
         Assert.Equal({"Database.dbs"}, Directory.GetFileSystemEntries(projekt).Select(Function(eintrag) Path.GetFileName(eintrag)))
         Assert.Equal({"a.jpg"}, form.ListBox1.Items.Cast(Of String))
         Assert.True(File.Exists(Path.Combine(quelle, "a.jpg")))
+        Assert.False(form.Button7.Visible)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub TakenNumberIsPassedOver()
+        Dim projekt = NewFolder()
+        Dim quelle = NewFolder()
+        MakeJpegs(quelle, "a.jpg")
+        MakeJpegs(Directory.CreateDirectory(Path.Combine(projekt, "Blau")).FullName, "Blau_00002.jpg")
+        Dim form = Ready(projekt, quelle)
+        NameBox(form, 0).Text = "Blau"
+
+        ClickOn(Tile(form, 0))
+
+        Assert.True(File.Exists(Path.Combine(projekt, "Blau", "Blau_00003.jpg")))
+        Assert.Empty(form.ListBox1.Items)
         form.Dispose()
     End Sub
 
