@@ -13,7 +13,7 @@ Public Class Form1
     Public Bildname As String
     ''' <summary>
     ''' While True, tile clicks copy nothing. It is set at start and whenever the list runs empty,
-    ''' and cleared when a source folder is chosen.
+    ''' and cleared when a source folder is chosen or undo puts a picture back.
     ''' </summary>
     Public Block As Boolean = False
     Public Dirtext As String = ""
@@ -274,7 +274,7 @@ Public Class Form1
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
 
         ' Originaldatei zurückkopieren, falls gewünscht
-        If CheckBox2.Checked = False Then
+        If Not File.Exists(Ziel) Then
             ' The original is copied back only if it was deleted during sorting.
             My.Computer.FileSystem.CopyFile(Quelle, Ziel)
         End If
@@ -285,6 +285,7 @@ Public Class Form1
         'Dateiname zur Listbox hinzufügen
         ListBox1.Items.Insert(0, Fname)
         ListBox1.Refresh()
+        Block = False
 
         ' Diashow anpassen
         PicArray(Boxname).ImageLocation = My.Computer.FileSystem.GetFiles(Diry).FirstOrDefault
@@ -308,7 +309,8 @@ Public Class Form1
         ListBox1.Refresh()
 
 
-        ' An empty list blocks further tile clicks until a new source folder is loaded.
+        ' An empty list blocks further tile clicks until a new source folder is loaded or undo puts a
+        ' picture back.
         If ListBox1.Items.Count = 0 Then
             Block = True
             Exit Sub
@@ -366,11 +368,11 @@ Public Class Form1
             If TxtArray(i).Text <> "" Then
                 TxtArray(i).BackColor = Color.Beige
 
-                ' GetFiles throws if the category folder no longer exists under Projektpfad.
+                ' A category folder that no longer exists under Projektpfad counts as empty.
                 Dim ordner As New IO.DirectoryInfo(Projektpfad & "\" & TxtArray(i).Text)
-                Dim dateien() As IO.FileInfo
+                Dim dateien() As IO.FileInfo = {}
                 Dim datei As IO.FileInfo
-                dateien = ordner.GetFiles("*.*")
+                If ordner.Exists Then dateien = ordner.GetFiles("*.*")
                 Dim dname As String = ""
 
                 ' Leaves dname at the last file found. An empty folder leaves "", which clears the

@@ -20,6 +20,7 @@ Public Class FolderTests
         Dim projekt = NewFolder()
         Dim zeilen(2100) As String
         zeilen(143) = "Cello"
+        zeilen(145) = "Viola"
         File.WriteAllLines(Path.Combine(projekt, "Database.dbs"), zeilen)
         Dim gespeichert = File.ReadAllBytes(Path.Combine(projekt, "Database.dbs"))
         MakeJpegs(Directory.CreateDirectory(Path.Combine(projekt, "Cello")).FullName, "Cello_00001.jpg")

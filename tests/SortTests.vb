@@ -99,6 +99,7 @@ Public Class SortTests
         Dim form = Ready(projekt, quelle)
         NameBox(form, 5).Text = "Blau"
         ClickOn(Tile(form, 5))
+        form.CheckBox2.Checked = True
 
         form.Button7.PerformClick()
 
@@ -125,6 +126,9 @@ Public Class SortTests
         Assert.True(File.Exists(Path.Combine(quelle, "a.jpg")))
         Assert.True(String.IsNullOrEmpty(Tile(form, 5).ImageLocation))
         Assert.False(form.Button7.Visible)
+
+        ClickOn(Tile(form, 5))
+        Assert.True(File.Exists(Path.Combine(projekt, "Blau", "Blau_00001.jpg")))
         form.Dispose()
     End Sub
 
