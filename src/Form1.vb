@@ -138,7 +138,7 @@ Public Class Form1
 
     Private Sub PicArray_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim zufall As String = ""
+        Dim nummer As String = ""
 
         Dim counter As Long = 1
 
@@ -206,22 +206,22 @@ Public Class Form1
                     ' Pads to five digits: 7 gives "00007" and 123 gives "00123". From 10000 on the
                     ' number is used as it is.
                     If counter < 10 Then
-                        zufall = "0000" & counter
+                        nummer = "0000" & counter
                     ElseIf counter < 100 Then
-                        zufall = "000" & counter
+                        nummer = "000" & counter
                     ElseIf counter < 1000 Then
-                        zufall = "00" & counter
+                        nummer = "00" & counter
                     ElseIf counter < 10000 Then
-                        zufall = "0" & counter
+                        nummer = "0" & counter
                     Else
-                        zufall = CStr(counter)
+                        nummer = CStr(counter)
                     End If
 
                     ' A name already taken, e.g. after an earlier picture of the folder was deleted,
                     ' moves on to the next free number.
-                    Do While File.Exists(Diry & TxtArray(location).Text & "_" & zufall & ".jpg")
+                    Do While File.Exists(Diry & TxtArray(location).Text & "_" & nummer & ".jpg")
                         counter = counter + 1
-                        zufall = Format(counter, "00000")
+                        nummer = Format(counter, "00000")
                     Loop
 
                     ' Neuen Dateinamen erstellen
@@ -232,10 +232,10 @@ Public Class Form1
 
                     ' Dateien kopieren
                     My.Computer.FileSystem.CopyFile(neu, Projektpfad & "\" & TxtArray(location).Text & "\" & _
-                    TxtArray(location).Text & "_" & zufall & ".jpg")
+                    TxtArray(location).Text & "_" & nummer & ".jpg")
 
                     PicArray(location).ImageLocation = Projektpfad & "\" & TxtArray(location).Text & "\" & _
-                    TxtArray(location).Text & "_" & zufall & ".jpg"
+                    TxtArray(location).Text & "_" & nummer & ".jpg"
 
 
                     ' Löschen der Originale. jeweils checkbox2 abfragen
@@ -248,7 +248,7 @@ Public Class Form1
                     ' Quelle is the new copy and Ziel the original path. Both are overwritten on
                     ' each pass, so undo only sees the last picture of a multi-selection.
                     Quelle = Projektpfad & "\" & TxtArray(location).Text & "\" & _
-                   TxtArray(location).Text & "_" & zufall & ".jpg"
+                   TxtArray(location).Text & "_" & nummer & ".jpg"
 
                     Ziel = neu
 
@@ -334,7 +334,6 @@ Public Class Form1
 
     Private Sub LetArray_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim zufall As String = ""
         Dim SearchButton As Button
         SearchButton = CType(sender, Button)
 
