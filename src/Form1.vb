@@ -23,8 +23,8 @@ Public Class Form1
     Public Seite As Long = 0
     Public Listpos As Integer = 0
     Dim Fname As String = ""
-    Dim Boxname As Integer = 0
-    Dim Diry As String = ""
+    Dim Boxindex As Integer = 0
+    Dim Kategorieordner As String = ""
 
     Dim TxtArray(69) As TextBox
     Dim LetArray(29) As Button
@@ -155,8 +155,8 @@ Public Class Form1
             ' Suchen welche der Boxen angeklickt wurde
             For i As Long = LBound(PicArray) To UBound(PicArray)
                 If PicArray(i) Is clickedpic Then
-                    ' Boxname keeps the tile so the undo button can refresh its picture.
-                    Boxname = i
+                    ' Boxindex keeps the tile so the undo button can refresh its picture.
+                    Boxindex = i
                     location = i
                     Exit For
                 End If
@@ -179,28 +179,28 @@ Public Class Form1
                 ' Dateien kopieren
                 For a As Long = LBound(strng) To UBound(strng)
 
-                    ' The tile text is used directly as folder name and file prefix. Diry is kept
-                    ' for the undo button to refresh the tile.
-                    Diry = Projektpfad & "\" & TxtArray(location).Text & "\"
+                    ' The tile text is used directly as folder name and file prefix. Kategorieordner is
+                    ' kept for the undo button to refresh the tile.
+                    Kategorieordner = Projektpfad & "\" & TxtArray(location).Text & "\"
 
-                    If Not Directory.Exists(Diry) = True Then
+                    If Not Directory.Exists(Kategorieordner) = True Then
                         Try
                             ' If creation fails, the error is swallowed here and the
                             ' GetDirectories call below raises instead.
-                            CreateDirectory(Diry)
+                            CreateDirectory(Kategorieordner)
                         Catch ex As Exception
                         End Try
                     End If
 
 
-                    If Directory.GetDirectories(Diry).Length = 0 AndAlso _
-                      Directory.GetFiles(Diry).Length = 0 Then
+                    If Directory.GetDirectories(Kategorieordner).Length = 0 AndAlso _
+                      Directory.GetFiles(Kategorieordner).Length = 0 Then
                         counter = 0
                     End If
 
                     ' The running number is the count of all files already in the folder plus one,
                     ' so 4 files give 5 and the name "Name_00005.jpg".
-                    counter = Directory.GetFiles(Diry).Length + 1
+                    counter = Directory.GetFiles(Kategorieordner).Length + 1
 
 
                     ' Pads to five digits: 7 gives "00007" and 123 gives "00123". From 10000 on the
@@ -219,7 +219,7 @@ Public Class Form1
 
                     ' A name already taken, e.g. after an earlier picture of the folder was deleted,
                     ' moves on to the next free number.
-                    Do While File.Exists(Diry & TxtArray(location).Text & "_" & nummer & ".jpg")
+                    Do While File.Exists(Kategorieordner & TxtArray(location).Text & "_" & nummer & ".jpg")
                         counter = counter + 1
                         nummer = Format(counter, "00000")
                     Loop
@@ -288,7 +288,7 @@ Public Class Form1
         Block = False
 
         ' Diashow anpassen
-        PicArray(Boxname).ImageLocation = My.Computer.FileSystem.GetFiles(Diry).FirstOrDefault
+        PicArray(Boxindex).ImageLocation = My.Computer.FileSystem.GetFiles(Kategorieordner).FirstOrDefault
 
         ' Erstes Element der LIstbox aktivieren
         ListBox1.SelectedIndex = 0
