@@ -168,8 +168,8 @@ Public Class Form1
                 counter = 0
 
                 ' Kopie des Dateinamens in ein Array zur weiteren Bearbeitung anlegen
-                Dim strng(ListBox1.SelectedItems.Count - 1) As String
-                ListBox1.SelectedItems.CopyTo(strng, 0)
+                Dim auswahl(ListBox1.SelectedItems.Count - 1) As String
+                ListBox1.SelectedItems.CopyTo(auswahl, 0)
 
                 ' SElektierte Einträge löschen
                 For i As Long = ListBox1.SelectedItems.Count - 1 To 0 Step -1
@@ -177,7 +177,7 @@ Public Class Form1
                 Next
 
                 ' Dateien kopieren
-                For a As Long = LBound(strng) To UBound(strng)
+                For a As Long = LBound(auswahl) To UBound(auswahl)
 
                     ' The tile text is used directly as folder name and file prefix. Kategorieordner is
                     ' kept for the undo button to refresh the tile.
@@ -224,14 +224,14 @@ Public Class Form1
                         nummer = Format(counter, "00000")
                     Loop
 
-                    ' Neuen Dateinamen erstellen
-                    Dim neu As String
-                    neu = Dirtext & "\" & strng(a)
+                    ' Pfad der Originaldatei
+                    Dim original As String
+                    original = Dirtext & "\" & auswahl(a)
                     ' Fname also holds only the last name of the batch.
-                    Fname = strng(a) 'Dateiname zwischenspeichern für Möglichkeit des Rückgängigmachens
+                    Fname = auswahl(a) 'Dateiname zwischenspeichern für Möglichkeit des Rückgängigmachens
 
                     ' Dateien kopieren
-                    My.Computer.FileSystem.CopyFile(neu, Projektpfad & "\" & TxtArray(location).Text & "\" & _
+                    My.Computer.FileSystem.CopyFile(original, Projektpfad & "\" & TxtArray(location).Text & "\" & _
                     TxtArray(location).Text & "_" & nummer & ".jpg")
 
                     PicArray(location).ImageLocation = Projektpfad & "\" & TxtArray(location).Text & "\" & _
@@ -242,7 +242,7 @@ Public Class Form1
                     If CheckBox2.Checked = False Then
                         ' Runs only while the "Originaldateien nicht löschen" box is unchecked.
                         ' This delete is permanent, not to the recycle bin.
-                        My.Computer.FileSystem.DeleteFile(neu)
+                        My.Computer.FileSystem.DeleteFile(original)
                     End If
 
                     ' Quelle is the new copy and Ziel the original path. Both are overwritten on
@@ -250,7 +250,7 @@ Public Class Form1
                     Quelle = Projektpfad & "\" & TxtArray(location).Text & "\" & _
                    TxtArray(location).Text & "_" & nummer & ".jpg"
 
-                    Ziel = neu
+                    Ziel = original
 
                     ' Database überarbeiten und im Verzeichnis abspeichern
                     Database(location + Seite) = TxtArray(location).Text
