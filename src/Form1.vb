@@ -438,9 +438,7 @@ Public Class Form1
 
                 ' Prüfen ob das Verzeichnis Bilder enthält
                 If Directory.GetFiles(PfadDatei, "*.jpg").Length = 0 Then
-                    Dim tmpdialog As String
-                    tmpdialog = MsgBox("Dieses Verzeichnis enthält keine Bilddateien!", MsgBoxStyle.OkOnly)
-                    If tmpdialog = 1 Then
+                    If MsgBox("Dieses Verzeichnis enthält keine Bilddateien!", MsgBoxStyle.OkOnly) = MsgBoxResult.Ok Then
                         FolderBrowserDialog2.Dispose()
                         Exit Sub
                     End If
