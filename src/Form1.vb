@@ -593,11 +593,8 @@ Public Class Form1
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
 
         'Hilfemodul aufrufen
-        Dim filename As String
         ' BaseDirectory ends with a separator, so the help file name is appended directly.
-        Dim appPath As String = AppDomain.CurrentDomain.BaseDirectory
-        filename = appPath & "help.CHM"
-        System.Diagnostics.Process.Start(filename)
+        System.Diagnostics.Process.Start(AppDomain.CurrentDomain.BaseDirectory & "help.CHM")
     End Sub
 
     ' Bild groß anzeigen
