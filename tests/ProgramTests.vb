@@ -1,10 +1,19 @@
 Public Class ProgramTests
 
+    ''' <summary>
+    ''' Runs xdotool, up to three times: its search fails with BadWindow when a window it walks
+    ''' through closes meanwhile.
+    ''' </summary>
     Private Shared Function Xdotool(argumente As String) As Integer
-        Using aufruf = Diagnostics.Process.Start("timeout", "20 xdotool " & argumente)
-            aufruf.WaitForExit()
-            Return aufruf.ExitCode
-        End Using
+        Dim ergebnis = 1
+        For versuch = 1 To 3
+            Using aufruf = Diagnostics.Process.Start("timeout", "20 xdotool " & argumente)
+                aufruf.WaitForExit()
+                ergebnis = aufruf.ExitCode
+            End Using
+            If ergebnis = 0 Then Exit For
+        Next
+        Return ergebnis
     End Function
 
     <Fact>
